@@ -7,6 +7,21 @@ Imports System.ServiceModel
 Namespace JALRARENData
     
     ''' <summary>
+    ''' Service contract of the streamed file transfer service. Both operations exchange message
+    ''' contracts, so the stream is the whole body and everything else travels in headers.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.ServiceContractAttribute(ConfigurationName:="JALRARENData.ICDXWebSpaceFileTransfer")>  _
+    Public Interface ICDXWebSpaceFileTransfer
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/ICDXWebSpaceFileTransfer/UploadFile", ReplyAction:="http://tempuri.org/ICDXWebSpaceFileTransfer/UploadFileResponse")>  _
+        Function UploadFile(ByVal request As PelnoNo.JALRARENData.RemoteFileInfo) As PelnoNo.JALRARENData.UploadResponse
+        
+        <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/ICDXWebSpaceFileTransfer/DownloadFile", ReplyAction:="http://tempuri.org/ICDXWebSpaceFileTransfer/DownloadFileResponse")>  _
+        Function DownloadFile(ByVal request As PelnoNo.JALRARENData.DownloadRequest) As PelnoNo.JALRARENData.RemoteFileInfo
+    End Interface
+    
+    ''' <summary>
     ''' Message contract for a streamed upload or download. WCF streaming allows a single body
     ''' member, the Stream, so every other value travels as a SOAP header. The header names and
     ''' namespace make up the wire format the service expects. Renaming a field or changing the

@@ -465,4 +465,196 @@ Namespace JALRARENWebSpaceData
         End Function
     End Class
     
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class CDXESafeFileWebSpaceLogin
+        Public Property LoginError As Boolean
+        Public Property LoginErrorReason As String
+        Public Property UserType As JALRARENUserTypes
+        Public Property BizID As Integer
+        Public Property cID As Integer
+        Public Property rID As Integer
+        Public Property FirstName As String
+        Public Property LastName As String
+    End Class
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class CDXESafeFileUploadResponse
+        Public Property UploadError As Boolean
+        Public Property UploadErrorMessage As String
+    End Class
+    
+    ''' <summary>
+    ''' A client signs in as itself; staff act as their own rep.
+    ''' </summary>
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Enum JALRARENUserTypes
+        Staff
+        Client
+    End Enum
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class JALRARENWebSpaceDemoRequestData
+    End Class
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class JALRARENWebSpaceDemoRequestResponse
+    End Class
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class JALRARENWebSpaceActivationDetails
+    End Class
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class JALRARENWebSpaceOrderData
+    End Class
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class JALRARENWebSpaceOrderResponse
+    End Class
+    
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://webspace.example/JALRARENWebServices/JALRARENWebspace/")>  _
+    Public Class JALRARENWebSpaceAccountDetails
+    End Class
+    
+    ''' <summary>
+    ''' What an XxxCompleted event carries. Reading Result rethrows the call's Error, or raises
+    ''' InvalidOperationException for a cancelled call.
+    ''' </summary>
+    Public Class JALRARENWebspaceCompletedEventArgs(Of T)
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As T
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),T)
+            End Get
+        End Property
+    End Class
+    
+    Public Delegate Sub SubmitDemoDataCompletedEventHandler(ByVal sender As Object, ByVal e As SubmitDemoDataCompletedEventArgs)
+    
+    Public Class SubmitDemoDataCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of JALRARENWebSpaceDemoRequestResponse)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub ActivateDemoCompletedEventHandler(ByVal sender As Object, ByVal e As ActivateDemoCompletedEventArgs)
+    
+    Public Class ActivateDemoCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of JALRARENWebSpaceDemoRequestResponse)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub DownloadActivationDetailsCompletedEventHandler(ByVal sender As Object, ByVal e As DownloadActivationDetailsCompletedEventArgs)
+    
+    Public Class DownloadActivationDetailsCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of JALRARENWebSpaceActivationDetails)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub ActivateFullAccountCompletedEventHandler(ByVal sender As Object, ByVal e As ActivateFullAccountCompletedEventArgs)
+    
+    Public Class ActivateFullAccountCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of JALRARENWebSpaceOrderResponse)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub ActivateFullAccountNEWCompletedEventHandler(ByVal sender As Object, ByVal e As ActivateFullAccountNEWCompletedEventArgs)
+    
+    Public Class ActivateFullAccountNEWCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of JALRARENWebSpaceOrderResponse)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub IsLoginIDInUseCompletedEventHandler(ByVal sender As Object, ByVal e As IsLoginIDInUseCompletedEventArgs)
+    
+    Public Class IsLoginIDInUseCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of Integer)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub DownloadAccountDetailsCompletedEventHandler(ByVal sender As Object, ByVal e As DownloadAccountDetailsCompletedEventArgs)
+    
+    Public Class DownloadAccountDetailsCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of JALRARENWebSpaceAccountDetails)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub UpdateAccountDetailsCompletedEventHandler(ByVal sender As Object, ByVal e As UpdateAccountDetailsCompletedEventArgs)
+    
+    Public Class UpdateAccountDetailsCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of Boolean)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub CheckESafeFileLoginCompletedEventHandler(ByVal sender As Object, ByVal e As CheckESafeFileLoginCompletedEventArgs)
+    
+    Public Class CheckESafeFileLoginCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of CDXESafeFileWebSpaceLogin)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub GetClientListCompletedEventHandler(ByVal sender As Object, ByVal e As GetClientListCompletedEventArgs)
+    
+    Public Class GetClientListCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of System.Data.DataTable)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
+    Public Delegate Sub UploadClientFileCompletedEventHandler(ByVal sender As Object, ByVal e As UploadClientFileCompletedEventArgs)
+    
+    Public Class UploadClientFileCompletedEventArgs
+        Inherits JALRARENWebspaceCompletedEventArgs(Of CDXESafeFileUploadResponse)
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(results, exception, cancelled, userState)
+        End Sub
+    End Class
+    
 End Namespace
