@@ -134,7 +134,7 @@ Public Class ClientFiles
             ContentType = GetMIMEType(FilePath)
             FileName = FileName + FileType
 
-            ReDim FileByteStream(Length)
+            ReDim FileByteStream(Length - 1)
             fs.Read(FileByteStream, 0, CType(Length, Integer))
             fs.Close()
 
@@ -145,6 +145,7 @@ Public Class ClientFiles
                     UploadErrorMessage = er.UploadErrorMessage
                 End If
             End Using
+            Return True
         Catch ex As Exception
             Return False
         End Try
