@@ -17,15 +17,13 @@ Public Class Field
     Private ReadOnly Owner As Recordset
     Private ReadOnly Ordinal As Integer
 
-    Friend Sub New(ByVal Owner As Recordset, ByVal Ordinal As Integer, ByVal Name As String, ByVal Type As DataTypeEnum)
+    Friend Sub New(ByVal Owner As Recordset, ByVal Ordinal As Integer, ByVal Name As String)
         Me.Owner = Owner
         Me.Ordinal = Ordinal
         Me.Name = Name
-        Me.Type = Type
     End Sub
 
     Public ReadOnly Property Name As String
-    Public ReadOnly Property Type As DataTypeEnum
 
     ''' <summary>The value of this field in the current record, or in the record that AddNew began.</summary>
     Public Property Value As Object
@@ -46,8 +44,9 @@ Public Class Fields
         Me.Owner = Owner
     End Sub
 
+    ''' <summary>Adds a field; this stand-in keeps each value as it is given, whatever the Type.</summary>
     Public Sub Append(ByVal Name As String, ByVal Type As DataTypeEnum)
-        List.Add(New Field(Owner, List.Count, Name, Type))
+        List.Add(New Field(Owner, List.Count, Name))
     End Sub
 
     Public ReadOnly Property Count As Integer
