@@ -526,8 +526,8 @@ Namespace JALRARENWebSpaceData
     End Class
     
     ''' <summary>
-    ''' What an XxxCompleted event carries. Reading Result rethrows the call's Error, or raises
-    ''' InvalidOperationException for a cancelled call.
+    ''' What an XxxCompleted event carries. Reading Result raises the call's Error inside a
+    ''' TargetInvocationException, or InvalidOperationException for a cancelled call.
     ''' </summary>
     Public Class JALRARENWebspaceCompletedEventArgs(Of T)
         Inherits System.ComponentModel.AsyncCompletedEventArgs
