@@ -1,11 +1,14 @@
 Imports System.Configuration
 
+' One test points the library's shared setting where nothing listens, so no test may run beside it.
+<Assembly: CollectionBehavior(CollectionBehavior.CollectionPerAssembly)>
+
 Public Class SignInTests
     ''' <summary>The library's settings, so that one test can point the webspace URL where nothing listens.</summary>
     Private Shared ReadOnly Settings As ApplicationSettingsBase =
         GetType(ClientFiles).Assembly.GetType("PelnoNo.My.MySettings").GetProperty("Default").GetValue(Nothing)
 
-    <Fact(DisableParallelization:=True)>
+    <Fact>
     Public Sub LoginAgainstAServiceThatDoesNotAnswerGivesFalseAndTheMessage()
         Const name = "PelnoNo_JALRARENWebSpaceData_JALRARENWebspaceFunctions"
         Dim url = Settings(name)
