@@ -9,11 +9,11 @@ Imports PelnoNo.JALRARENData
 
 Public Class ClientFiles
     ''' <summary>
-    ''' Service-level credentials, sent with every web service call in this class alongside any
-    ''' customer credentials.
+    ''' Service-level credentials, read from the settings WSUsername and WSPassword in the program's
+    ''' config, sent with every web service call in this class alongside any customer credentials.
     ''' </summary>
-    Private WSUsername As String = "administrator"
-    Private WSPassword As String = "YOUR_SERVICE_PASSWORD"
+    Private WSUsername As String = My.Settings.WSUsername
+    Private WSPassword As String = My.Settings.WSPassword
     ''' <summary>
     ''' Signs a staff member or client in and fills the ByRef outputs. It never throws: any
     ''' exception's message becomes LoginErrorReason and the result is False. On failure the

@@ -27,6 +27,22 @@ Namespace My
                 Return CType(Me("PelnoNo_JALRARENWebSpaceData_JALRARENWebspaceFunctions"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WSUsername() As String
+            Get
+                Return CType(Me("WSUsername"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WSPassword() As String
+            Get
+                Return CType(Me("WSPassword"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
