@@ -99,6 +99,7 @@ Public Class ClientFiles
                         client.Close()
 
                     Catch ex As Exception
+                        If client IsNot Nothing Then client.Abort()
                         UploadError = True
                         UploadErrorMessage = ex.Message
                     End Try
@@ -148,6 +149,8 @@ Public Class ClientFiles
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Function
     Private Function StrToByteArray(ByVal strData As String) As Byte()
@@ -187,9 +190,12 @@ Public Class ClientFiles
             key = rk.OpenSubKey("MIME\Database\Content Type\" + subkeyName)
             If (LCase(key.GetValue("Extension")) = strContentType) Then
                 outValue = subkeyName.ToString()
+                key.Close()
                 Exit For
             End If
+            key.Close()
         Next
+        sk.Close()
 
         Return outValue
 
