@@ -95,7 +95,7 @@ Public Class ClientFiles
                         ' The file name is passed as an expression, so the name the service writes
                         ' back through that ByRef argument is dropped. The error message arrives
                         ' as the return value and the flag through UploadError.
-                        UploadErrorMessage = client.UploadFile(Author, AuthorID, BizID, ClientID, contentType, CustPassword, CustUsername, CType(myJALRARENFile.Name.ToString(), String), ext, CType(myJALRARENFile.Length.ToString(), Long), WSPassword, RepID, WSUsername, sp, UploadError)
+                        UploadErrorMessage = client.UploadFile(Author, AuthorID, BizID, ClientID, contentType, CustPassword, CustUsername, myJALRARENFile.Name, ext, myJALRARENFile.Length, WSPassword, RepID, WSUsername, sp, UploadError)
                         client.Close()
 
                     Catch ex As Exception
