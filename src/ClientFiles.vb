@@ -176,8 +176,8 @@ Public Class ClientFiles
         ' Define the required permission.
         Dim regPermission As New RegistryPermission(RegistryPermissionAccess.Read, "\\HKEY_CLASSES_ROOT")
         Dim rk, sk, key As RegistryKey
-        Dim oFI As Object = New IO.FileInfo(filepath)
-        Dim strContentType As String = LCase(oFI.Extension)
+        Dim oFI As New IO.FileInfo(filepath)
+        Dim strExtension As String = LCase(oFI.Extension)
         Dim subkeyName As String = ""
         Dim outValue As String
 
@@ -188,8 +188,8 @@ Public Class ClientFiles
         sk = rk.OpenSubKey("MIME\Database\Content Type")
         For Each subkeyName In sk.GetSubKeyNames()
             key = rk.OpenSubKey("MIME\Database\Content Type\" + subkeyName)
-            If (LCase(key.GetValue("Extension")) = strContentType) Then
-                outValue = subkeyName.ToString()
+            If (LCase(key.GetValue("Extension")) = strExtension) Then
+                outValue = subkeyName
                 key.Close()
                 Exit For
             End If
