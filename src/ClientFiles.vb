@@ -158,12 +158,10 @@ Public Class ClientFiles
 
         Return encoding.GetBytes(strData)
     End Function
-    Private Function ByteArrayToSring(ByVal ByteData() As Byte) As String
+    Private Function ByteArrayToString(ByVal ByteData() As Byte) As String
         Dim encoding As New System.Text.ASCIIEncoding()
 
-        Dim Script As String = encoding.GetString(ByteData)
-
-        Return Script
+        Return encoding.GetString(ByteData)
     End Function
     Private Sub uploadStreamWithProgress_ProgressChanged(ByVal sender As Object, ByVal e As StreamWithProgress.ProgressChangedEventArgs)
     End Sub
